@@ -261,7 +261,7 @@ Partial Class FormTerm
         '
         Me.ButtonConnect.Location = New System.Drawing.Point(451, 32)
         Me.ButtonConnect.Name = "ButtonConnect"
-        Me.ButtonConnect.Size = New System.Drawing.Size(87, 21)
+        Me.ButtonConnect.Size = New System.Drawing.Size(87, 22)
         Me.ButtonConnect.TabIndex = 17
         Me.ButtonConnect.Text = "Connect"
         Me.ButtonConnect.UseVisualStyleBackColor = true
@@ -362,7 +362,7 @@ Partial Class FormTerm
         '
         Me.ButtonScanPorts.Location = New System.Drawing.Point(451, 10)
         Me.ButtonScanPorts.Name = "ButtonScanPorts"
-        Me.ButtonScanPorts.Size = New System.Drawing.Size(87, 21)
+        Me.ButtonScanPorts.Size = New System.Drawing.Size(87, 22)
         Me.ButtonScanPorts.TabIndex = 29
         Me.ButtonScanPorts.Text = "Scan Ports"
         Me.ButtonScanPorts.UseVisualStyleBackColor = true
@@ -375,7 +375,7 @@ Partial Class FormTerm
         '
         Me.ButtonSave.Location = New System.Drawing.Point(451, 12)
         Me.ButtonSave.Name = "ButtonSave"
-        Me.ButtonSave.Size = New System.Drawing.Size(87, 21)
+        Me.ButtonSave.Size = New System.Drawing.Size(87, 22)
         Me.ButtonSave.TabIndex = 23
         Me.ButtonSave.Text = "Save"
         Me.ButtonSave.UseVisualStyleBackColor = true
