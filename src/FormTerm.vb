@@ -328,6 +328,8 @@ Public Class FormTerm
             Exit Sub
         End If
         For count = 0 To tagReadIndex - 1
+            ' The end above is read once, so the loop stops here when removals shortened the list.
+            If (count >= tagReadIndex) Then Exit For
             tagsRead(count).readTick += 1  'number of seconds passed can be counted this way
             'check first combobox number
             If (tagsRead(count).readTick = maxTick(0)) Then
