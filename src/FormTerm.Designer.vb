@@ -369,7 +369,7 @@ Partial Class FormTerm
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.Filter = """Text Files|*.txt|All Files|*.*"""
+        Me.SaveFileDialog1.Filter = "Text Files|*.txt|All Files|*.*"
         '
         'ButtonSave
         '

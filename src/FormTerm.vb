@@ -80,12 +80,12 @@ Public Class FormTerm
     End Sub
 
     ''' <summary>
-    ''' This handler runs off the UI thread, so the text goes to the UI thread through Invoke before
-    ''' any control is touched.
+    ''' This handler runs off the UI thread, so the text goes to the UI thread through BeginInvoke
+    ''' before any control is touched. It does not wait there, so a Close on the UI thread can't hang.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         Dim str As [String] = SerialPort1.ReadExisting()
-        Me.Invoke(myDelegate, New Object() {str})
+        Me.BeginInvoke(myDelegate, New Object() {str})
     End Sub
 
     ''' <summary>
@@ -523,7 +523,7 @@ Public Class FormTerm
             Exit Sub
         End If
 
-        SaveFileDialog1.ShowDialog()
+        If (SaveFileDialog1.ShowDialog() <> DialogResult.OK) Then Exit Sub
         If (SaveFileDialog1.FileName = "") Then Exit Sub
 
         ' File number 1 in Output mode replaces any existing file. Each line holds the tag text,

@@ -47,15 +47,15 @@ Public Class FormTermTests
         target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Sub
 
-    ''' <summary>Runs a step that opens a message box or dialog, closes it, and keeps the box's text.</summary>
-    Private Sub Answer(steps As Action)
+    ''' <summary>Runs a step that opens a message box or dialog, closes it (with OK if accept), and keeps the box's text.</summary>
+    Private Sub Answer(steps As Action, Optional accept As Boolean = False)
         Message = Nothing
         Dim closer As New Windows.Forms.Timer With {.Interval = 300}
         AddHandler closer.Tick, Sub()
-                                    For Each open In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Term).ToList()
+                                    For Each open In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                         Dim text = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                         If text IsNot Nothing Then Message = text.GetValue(open)
-                                        open.Close()
+                                        If accept Then open.AcceptButton.PerformClick() Else open.Close()
                                     Next
                                 End Sub
         closer.Start()
@@ -127,14 +127,19 @@ Public Class FormTermTests
 
     <Fact>
     Public Sub SaveWritesOneLinePerTag()
-        Dim file = IO.Path.GetTempFileName()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".txt")
         Run(Sub()
                 Answer(AddressOf Term.ButtonSave.PerformClick)
                 Assert.Equal("Nothing to save", Message)
                 Receive(Tag1 & vbCrLf & Tag2 & vbCrLf)
                 Term.SaveFileDialog1.FileName = file
+                Answer(AddressOf Term.ButtonSave.PerformClick, True)
+                Dim saved = IO.File.ReadAllLines(file)
+                Assert.Equal(Rows().Select(Function(r) r.Text & " " & r.SubItems(2).Text & " " & DateString), saved)
+                ' Cancel in the dialog of a later save leaves the file as it was.
+                Receive(Tag3 & vbCrLf)
                 Answer(AddressOf Term.ButtonSave.PerformClick)
-                Assert.Equal(Rows().Select(Function(r) r.Text & " " & r.SubItems(2).Text & " " & DateString), IO.File.ReadAllLines(file))
+                Assert.Equal(saved, IO.File.ReadAllLines(file))
             End Sub)
         IO.File.Delete(file)
     End Sub
