@@ -84,7 +84,7 @@ Public Class FormTerm
     ''' before any control is touched. It does not wait there, so a Close on the UI thread can't hang.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
-        Dim str As [String] = SerialPort1.ReadExisting()
+        Dim str As String = SerialPort1.ReadExisting()
         Me.BeginInvoke(myDelegate, New Object() {str})
     End Sub
 
@@ -93,7 +93,7 @@ Public Class FormTerm
     ''' until a CR arrives. In the found path GlobalString is not cleared, and it is the following
     ''' LF that empties it.
     ''' </summary>
-    Sub UpdateTextBoxSerialInMethod(ByVal str As [String])
+    Sub UpdateTextBoxSerialInMethod(ByVal str As String)
         Dim i, j, A As Integer
         Dim nLines() As String
         Dim found As Boolean = False
