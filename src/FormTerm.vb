@@ -101,12 +101,12 @@ Public Class FormTerm
         Dim hours, minutes As Integer
         With TextBoxSerialIn
             For i = 0 To str.Length - 1
-                If (str(i) = Chr(10)) Then
+                If (str(i) = vbLf) Then
                     .ForeColor = Color.Red
                     .Text += "<LF>"
                     GlobalString = "" 'clean global string
                     .ForeColor = Color.Aqua
-                ElseIf (str(i) = Chr(13)) Then
+                ElseIf (str(i) = vbCr) Then
                     .ForeColor = Color.Red
                     .Text += "<CR>" & vbCrLf
                     .ForeColor = Color.Aqua
