@@ -94,11 +94,11 @@ Public Class FormTerm
     ''' LF that empties it.
     ''' </summary>
     Sub UpdateTextBoxSerialInMethod(ByVal str As String)
-        Dim i, j, A As Integer
+        Dim i, j As Integer
         Dim nLines() As String
         Dim found As Boolean = False
         Dim foundIndex As Integer
-        Dim hours, minutes As Integer
+        Dim minutes, seconds As Integer
         With TextBoxSerialIn
             For i = 0 To str.Length - 1
                 If (str(i) = vbLf) Then
@@ -248,16 +248,15 @@ Public Class FormTerm
                                         ' 120 gives "2 minutes", and 45 gives "45 seconds".
                                         ' GlobalString is reused for the message and cleared just
                                         ' after.
-                                        A = secondsTotal
-                                        If (A > 59) Then
-                                            hours = A \ 60
-                                            GlobalString = GlobalString + CStr(hours) + " minutes"
-                                            minutes = A - (hours * 60)
-                                            If (minutes <> 0) Then
-                                                GlobalString = GlobalString + " and " + CStr(minutes) + " seconds"
+                                        If (secondsTotal > 59) Then
+                                            minutes = secondsTotal \ 60
+                                            GlobalString = GlobalString + CStr(minutes) + " minutes"
+                                            seconds = secondsTotal - (minutes * 60)
+                                            If (seconds <> 0) Then
+                                                GlobalString = GlobalString + " and " + CStr(seconds) + " seconds"
                                             End If
                                         Else
-                                            GlobalString = GlobalString + CStr(A) + " seconds"
+                                            GlobalString = GlobalString + CStr(secondsTotal) + " seconds"
                                         End If
                                         MsgBox(GlobalString)
                                     End If
