@@ -299,21 +299,18 @@ Public Class FormTerm
         Dim maxTick(3) As Integer
         Dim tagBuffer() As String
         Dim count As Integer
-        Dim myChar() As Char
-        Dim B As Boolean = False
-        Dim found As Integer = 0
+        Dim listChanged As Boolean = False
+        Dim removedCount As Integer = 0
         Dim A As Integer
         If tagReadIndex = 0 Then
             TextBoxNumOfTags.Text = "0"
             Exit Sub
         End If
         secondsTotal += 1
-        ReDim myChar(0)
-        myChar(0) = ","
         ' ComboBoxTimes holds three second thresholds: yellow, red, removal. With "15,20,30", a
         ' tag turns yellow at 15, red at 20, and is removed at 30 or later if CheckBoxRemove is
         ' checked. CInt raises an exception on non-numeric fields.
-        tagBuffer = ComboBoxTimes.Text.Split(myChar)
+        tagBuffer = ComboBoxTimes.Text.Split(","c)
         ' With fewer than three fields or thresholds out of order, no tag ages this tick, though
         ' secondsTotal has already been counted.
         If (tagBuffer.Length < 3) Then
@@ -332,14 +329,14 @@ Public Class FormTerm
             tagsRead(count).readTick += 1  'number of seconds passed can be counted this way
             'check first combobox number
             If (tagsRead(count).readTick = maxTick(0)) Then
-                B = True
+                listChanged = True
                 tagsRead(count).readColor = Color.Yellow
             ElseIf (tagsRead(count).readTick = maxTick(1)) Then
-                B = True
+                listChanged = True
                 tagsRead(count).readColor = Color.Red
             ElseIf ((tagsRead(count).readTick >= maxTick(2)) And CheckBoxRemove.Checked = True) Then
                 'Here we erase this guy because X seconds passed
-                B = True
+                listChanged = True
                 'easier to identify
                 If (tagReadIndex = 1) Then
                     ' With one live tag, the slot is cleared in place and the list emptied.
@@ -349,7 +346,7 @@ Public Class FormTerm
                     tagsRead(0).readTime = ""
                     tagsRead(0).readColor = Color.White
                     tagReadIndex = 0
-                    found = 1
+                    removedCount = 1
 
                     ListView1.Items.Clear()
                     Exit For
@@ -366,7 +363,7 @@ Public Class FormTerm
                     count -= 1    'allowing to check for the other item that just moved to A position
                     tagReadIndex -= 1
                     TextBoxNumOfTags.Text = tagReadIndex.ToString
-                    found += 1
+                    removedCount += 1
                 End If
 
             End If
@@ -374,7 +371,7 @@ Public Class FormTerm
         Next count
 
         ' The list is only rebuilt when a colour changed or a tag was removed.
-        If B Then
+        If listChanged Then
             UpdateMyItems()
         End If
     End Sub
