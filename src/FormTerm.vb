@@ -526,7 +526,7 @@ Public Class FormTerm
         ' its last TimeString and the current DateString.
         FileOpen(1, SaveFileDialog1.FileName, OpenMode.Output)
         For A = 0 To tagReadIndex - 1
-            PrintLine(1, tagsRead(A).readData.ToString + " " + tagsRead(A).readTime.ToString + " " + DateString)
+            PrintLine(1, tagsRead(A).readData + " " + tagsRead(A).readTime + " " + DateString)
         Next A
         FileClose(1)
     End Sub
